@@ -171,10 +171,9 @@ Public Class frmDeclaraçãoRetençãoImpostos
 
     Private Sub btnImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImprimir.Click
         Me.intRowActual = 0
-        ' With intRowActual just set to 0 this reads 1 < Rows.Count - 1. Nothing is printed unless
-        ' Rows.Count, which also counts the new-row placeholder the print loop skips, is at least
-        ' 3.
-        If Me.intRowActual + 1 < Me.dgvDadosIRS.Rows.Count - 1 Then
+        ' Count - 1 leaves out the new-row placeholder the print loop skips, so this holds when at
+        ' least one employee is listed.
+        If Me.intRowActual < Me.dgvDadosIRS.Rows.Count - 1 Then
             If Me.chkContabilidade.Checked = True Then
                 ' When both copies are ticked, printing starts with the accounting copy, and the
                 ' archive copy follows in the same document.
