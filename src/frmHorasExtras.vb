@@ -83,8 +83,8 @@ Public Class frmHorasExtras
                     ' UPDATE with the same values.
                     Me.subGravarDados()
 
-                    ' Writes txbTotal as it stands when this runs. It is recalculated only in
-                    ' Finally below.
+                    ' The total is recalculated from the grid just edited, so txbTotal holds it.
+                    Me.subCalculaTotal()
                     Me.subGravarTotais()
 
                 End If

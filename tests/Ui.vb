@@ -13,7 +13,6 @@ Public NotInheritable Class Ui
 
     Private Shared m_controlo As Control
     Private Shared ReadOnly m_trinco As New Object
-    Private Shared m_naPreview As Boolean
 
     ''' <summary>The text of each message box closed, in order.</summary>
     Public Shared ReadOnly Mensagens As New List(Of String)
@@ -61,9 +60,14 @@ Public NotInheritable Class Ui
                                 m_controlo = New Control()
                                 m_controlo.CreateControl()
                                 Dim h As IntPtr = m_controlo.Handle
-                                Dim temporizador As New System.Windows.Forms.Timer With {.Interval = 100}
-                                AddHandler temporizador.Tick, AddressOf subFecharDiálogos
-                                temporizador.Start()
+                                ' Two timers: a timer does not tick again while its own handler runs, and
+                                ' running a document again can raise message boxes.
+                                Dim temporizadorPreview As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler temporizadorPreview.Tick, AddressOf subFecharPreview
+                                temporizadorPreview.Start()
+                                Dim temporizadorMensagens As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler temporizadorMensagens.Tick, AddressOf subFecharMensagens
+                                temporizadorMensagens.Start()
 
                                 Dim porta As String = If(Environment.GetEnvironmentVariable("SALARIOS_SQL_PORT"), "14330")
                                 Salários.My.MySettings.Default.strDataSouce = "localhost," & porta
@@ -80,27 +84,23 @@ Public NotInheritable Class Ui
         pronto.WaitOne()
     End Sub
 
-    Private Shared Sub subFecharDiálogos(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible Then Continue For
-            If TypeOf f Is PrintPreviewDialog AndAlso Not m_naPreview Then
-                m_naPreview = True
-                Try
-                    ' The document is run again, as the preview's own print button would.
-                    Dim doc As PrintDocument = CType(f, PrintPreviewDialog).Document
-                    Dim controlador As New PreviewPrintController
-                    doc.PrintController = controlador
-                    doc.Print()
-                    Páginas.Add(controlador.GetPreviewPageInfo().Length)
-                    f.Close()
-                Finally
-                    m_naPreview = False
-                End Try
-            ElseIf f.GetType().Name.Contains("MessageBox") Then
-                Dim campo As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Mensagens.Add(If(campo IsNot Nothing, CStr(campo.GetValue(f)), f.Text))
-                f.Close()
-            End If
+    Private Shared Sub subFecharPreview(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog).Where(Function(p) p.Visible).ToList()
+            ' The document is run again, as the preview's own print button would.
+            Dim doc As PrintDocument = f.Document
+            Dim controlador As New PreviewPrintController
+            doc.PrintController = controlador
+            doc.Print()
+            Páginas.Add(controlador.GetPreviewPageInfo().Length)
+            f.Close()
+        Next
+    End Sub
+
+    Private Shared Sub subFecharMensagens(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(m) m.Visible AndAlso m.GetType().Name.Contains("MessageBox")).ToList()
+            Dim campo As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Mensagens.Add(If(campo IsNot Nothing, CStr(campo.GetValue(f)), f.Text))
+            f.Close()
         Next
     End Sub
 

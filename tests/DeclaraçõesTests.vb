@@ -1,0 +1,97 @@
+Public Class DeclaraçãoRetençãoImpostosTests
+
+    Private Shared Function funAbrir() As frmDeclaraçãoRetençãoImpostos
+        Settings.sglTaxaSegSocialFuncionárioEmpresa = 11
+        Settings.sglTaxaSegSocialSócioEmpresa = 20
+        Settings.sglTaxaIRP = 25
+        Return Ui.Abrir(Function(m) m.btnRetençãoImpostos, Function() Salários.My.MyProject.Forms.frmDeclaraçãoRetençãoImpostos)
+    End Function
+
+    Private Shared Function funLinhas(ByVal dgv As DataGridView) As List(Of DataGridViewRow)
+        Return Ui.Valor(Function() dgv.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList())
+    End Function
+
+    <Fact>
+    Public Sub MêsComHorasExtrasERendasESubsídioSemRendas()
+        Bd.Funcionário(301, "Daniel Retenção")
+        Bd.Funcionário(302, "Eva Retenção", "Sim")
+        Bd.Mês(301, 2023, 5, 1000, 0, 20, 5, 0.1)
+        Bd.Mês(302, 2023, 5, 2000, 1, 0, 0, 0.2)
+        Bd.Mês(301, 2023, 13, 1000, 0, 0, 0, 0.1)
+        Bd.Executar("INSERT INTO HorasExtras VALUES (301, 2023, 5, 10, 2, 6, 0.5)")
+        Bd.Executar("INSERT INTO Rendas VALUES (2023, 5, 'Loja', 400)")
+        Dim frm As frmDeclaraçãoRetençãoImpostos = funAbrir()
+
+        Ui.Correr(Sub() frm.calMês.SelectDate(New Date(2023, 5, 1)))
+
+        Dim linhas As List(Of DataGridViewRow) = funLinhas(frm.dgvDadosIRS)
+        Assert.Equal({"Daniel Retenção", "Eva Retenção"}, linhas.Select(Function(r) CStr(r.Cells(frm.colDadosIRSNomeFuncionário.Index).Value)).ToArray())
+        ' 1000 + 2 h x 6 x 1,5 of overtime; the meal allowance is not subject.
+        Assert.Equal(1018.0F, linhas(0).Cells(frm.colDadosIRSSujeitoDescontos.Index).Value)
+        Assert.Equal(101.0F, linhas(0).Cells(frm.colDadosIRSDescontoIRS.Index).Value)
+        Assert.Equal(0.11F, linhas(0).Cells(frm.colDadosIRSTaxaSegSocial.Index).Value)
+        ' A day's absence is 8 hours at 2000 x 12 / 40 / 52; the partner's rate applies.
+        Assert.Equal(2000 - 8 * (2000.0F * 12 / (40 * 52)), CSng(linhas(1).Cells(frm.colDadosIRSSujeitoDescontos.Index).Value), 2)
+        Assert.Equal(381.0F, linhas(1).Cells(frm.colDadosIRSDescontoIRS.Index).Value)
+        Assert.Equal(0.2F, linhas(1).Cells(frm.colDadosIRSTaxaSegSocial.Index).Value)
+        Assert.Equal(482.0F.ToString("#,##0.00 €"), Ui.Valor(Function() frm.txbTotalDescontoIRS.Text))
+        Assert.Equal(100.0F.ToString("#,##0.00 €"), Ui.Valor(Function() frm.txbTotalDescontoIRP.Text))
+        Assert.Single(funLinhas(frm.dgvDadosIRP))
+
+        Ui.Correr(Sub() frm.btnSubsídioNatal.PerformClick())
+        linhas = funLinhas(frm.dgvDadosIRS)
+        Assert.Single(linhas)
+        Assert.Equal(13, linhas(0).Cells(frm.colDadosIRSMês.Index).Value)
+        Assert.Empty(funLinhas(frm.dgvDadosIRP))
+        Assert.Equal(0.0F.ToString("#,##0.00 €"), Ui.Valor(Function() frm.txbTotalDescontoIRP.Text))
+        Ui.Correr(Sub() frm.btnMêsCorrente.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub ImprimeUmÚnicoFuncionárioEmCadaCópia()
+        Bd.Funcionário(303, "Fábio Único")
+        Bd.Mês(303, 2023, 6, 900, 0, 0, 0, 0.1)
+        Dim frm As frmDeclaraçãoRetençãoImpostos = funAbrir()
+        Ui.Correr(Sub() frm.calMês.SelectDate(New Date(2023, 6, 1)))
+        Assert.Single(funLinhas(frm.dgvDadosIRS))
+        Ui.Páginas.Clear()
+
+        Ui.Correr(Sub()
+                      frm.chkContabilidade.Checked = True
+                      frm.chkArquivo.Checked = True
+                      frm.btnImprimir.PerformClick()
+                  End Sub)
+
+        ' Contabilidade and Arquivo, one page each.
+        Assert.Equal({2}, Ui.Páginas.ToArray())
+    End Sub
+
+End Class
+
+Public Class DeclaraçãoDescontosIRSTests
+
+    <Fact>
+    Public Sub FuncionáriosDoAnoEUmaPáginaPorFuncionárioECópia()
+        Bd.Funcionário(401, "Filipe Anual")
+        Bd.Funcionário(402, "Gabriela Anual")
+        Bd.Executar("INSERT INTO TotalMês VALUES (401, 2022, 1, 1000, 0.1, 100)")
+        Bd.Executar("INSERT INTO TotalMês VALUES (401, 2022, 2, 1000, 0.1, 100)")
+        Bd.Executar("INSERT INTO TotalMês VALUES (402, 2022, 1, 800, 0.05, 40)")
+        Dim frm As frmDeclaraçãoDescontosIRS = Ui.Abrir(Function(m) m.btnDeclaraçãoIRS, Function() Salários.My.MyProject.Forms.frmDeclaraçãoDescontosIRS)
+
+        ' The page takes the employee's data from the calendar's month.
+        Ui.Correr(Sub() frm.calMês.SelectDate(New Date(2022, 1, 15)))
+        Dim nomes As String() = Ui.Valor(Function() frm.dgvFuncionários.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(frm.colNomeFuncionário.Index).Value)).ToArray())
+        Assert.Equal({"Filipe Anual", "Gabriela Anual"}, nomes)
+
+        Ui.Páginas.Clear()
+        Ui.Correr(Sub() frm.btnImprimir.PerformClick())
+        Ui.Correr(Sub()
+                      frm.dgvFuncionários.Rows(1).Cells(frm.colImprimir.Index).Value = False
+                      frm.btnImprimir.PerformClick()
+                  End Sub)
+        ' Contabilidade, Funcionário and Arquivo for each ticked employee.
+        Assert.Equal({6, 3}, Ui.Páginas.ToArray())
+    End Sub
+
+End Class
