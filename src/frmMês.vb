@@ -217,7 +217,7 @@ Public Class frmMês
                 Me.txbVencimentoBase.Text = dbRead("VencimentoBase").ToString
                 Me.txbDiasSubRefeição.Text = dbRead("DiasSubRefeição").ToString
                 Me.txbSubRefeição.Text = dbRead("SubRefeição").ToString
-                Me.txbTaxaIRS.Text = (Convert.ToDecimal(dbRead("TaxaIRS")) * 100).ToString
+                Me.txbTaxaIRS.Text = (Convert.ToSingle(dbRead("TaxaIRS")) * 100).ToString
             End If
             dbRead.Close()
             dbConn.Close()
