@@ -28,7 +28,7 @@ Public Class frmMês
         Catch ex As Exception
             modLog.subErro(ex)
         Finally
-            Me.subBotões()
+            subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
             bolFimLoad = True
         End Try
     End Sub
@@ -52,19 +52,19 @@ Public Class frmMês
 
     Private Sub btnMêsCorrente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMêsCorrente.Click
         strMês = Me.calMês.ActiveMonth.Month.ToString
-        Me.subBotões()
+        subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
         Me.subCarregaValores()
     End Sub
 
     Private Sub btnSubsídioFérias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubsídioFérias.Click
         strMês = "Férias"
-        Me.subBotões()
+        subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
         Me.subCarregaValores()
     End Sub
 
     Private Sub btnSubsídioNatal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubsídioNatal.Click
         strMês = "Natal"
-        Me.subBotões()
+        subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
         Me.subCarregaValores()
     End Sub
 
@@ -96,7 +96,7 @@ Public Class frmMês
             Dim dbComm As New SqlCommand(strSql, dbConn)
             dbComm.Parameters.AddWithValue("@NumeroFuncionario", CInt(Me.strNúmeroFuncionário))
             dbComm.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year)
-            dbComm.Parameters.AddWithValue("@Mes", Me.funMêsDados())
+            dbComm.Parameters.AddWithValue("@Mes", funMêsDados(strMês, Me.calMês.ActiveMonth.Month))
             dbComm.Parameters.AddWithValue("@DiasMes", CInt(Me.txbDiasMês.Text))
             dbComm.Parameters.AddWithValue("@DiasBaixa", CInt(Me.txbDiasBaixa.Text))
             dbComm.Parameters.AddWithValue("@DiasFerias", CInt(Me.txbDiasFérias.Text))
@@ -121,28 +121,7 @@ Public Class frmMês
 
 #Region "Funções e Acções do Formulário"
 
-    ''' <summary>
-    ''' The Mês value of the period shown: 14 for the holiday bonus, 13 for the Christmas bonus,
-    ''' otherwise the calendar's month.
-    ''' </summary>
-    Private Function funMêsDados() As Integer
-        If strMês = "Férias" Then
-            Return 14
-        ElseIf strMês = "Natal" Then
-            Return 13
-        Else
-            Return Me.calMês.ActiveMonth.Month
-        End If
-    End Function
 
-    Private Sub subBotões()
-        Me.btnMêsCorrente.Enabled = (strMês = "Férias" OrElse strMês = "Natal")
-        Me.btnMêsCorrente.BackColor = If(Me.btnMêsCorrente.Enabled, Color.WhiteSmoke, Color.Aqua)
-        Me.btnSubsídioFérias.Enabled = (strMês <> "Férias")
-        Me.btnSubsídioFérias.BackColor = If(Me.btnSubsídioFérias.Enabled, Color.WhiteSmoke, Color.Aqua)
-        Me.btnSubsídioNatal.Enabled = (strMês <> "Natal")
-        Me.btnSubsídioNatal.BackColor = If(Me.btnSubsídioNatal.Enabled, Color.WhiteSmoke, Color.Aqua)
-    End Sub
 
     Private Sub subRebuildArvore()
         Try
@@ -207,7 +186,7 @@ Public Class frmMês
             dbComm = New SqlCommand("SELECT * FROM Mês WHERE NúmeroFuncionário=@NumeroFuncionario AND Ano=@Ano AND Mês=@Mes", dbConn)
             dbComm.Parameters.AddWithValue("@NumeroFuncionario", CInt(Me.strNúmeroFuncionário))
             dbComm.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year)
-            dbComm.Parameters.AddWithValue("@Mes", Me.funMêsDados())
+            dbComm.Parameters.AddWithValue("@Mes", funMêsDados(strMês, Me.calMês.ActiveMonth.Month))
             Dim dbRead As SqlDataReader = dbComm.ExecuteReader()
             If dbRead.Read() Then
                 Me.txbDiasMês.Text = dbRead("DiasMês").ToString

@@ -37,7 +37,7 @@ Public Class frmRecibosVencimento
         Catch ex As Exception
             Call modLog.subErro(ex)
         Finally
-            Call subBotões()
+            Call subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
             Me.bolFimLoad = True
         End Try
     End Sub
@@ -51,7 +51,7 @@ Public Class frmRecibosVencimento
             If bolFimLoad = True Then
                 strMês = Me.calMês.ActiveMonth.Month.ToString
                 Call subCarregaValores(strMês)
-                Call subBotões()
+                Call subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
             End If
         Catch ex As Exception
             Call modLog.subErro(ex)
@@ -61,19 +61,19 @@ Public Class frmRecibosVencimento
     Private Sub btnMêsCorrente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMêsCorrente.Click
         strMês = Me.calMês.ActiveMonth.Month.ToString
         Call subCarregaValores(strMês)
-        Call subBotões()
+        Call subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
     End Sub
 
     Private Sub btnSubsídioFérias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubsídioFérias.Click
         strMês = "Férias"
         Call subCarregaValores(strMês)
-        Call subBotões()
+        Call subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
     End Sub
 
     Private Sub btnSubsídioNatal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubsídioNatal.Click
         strMês = "Natal"
         Call subCarregaValores(strMês)
-        Call subBotões()
+        Call subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
     End Sub
 
     Private Sub btnImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImprimir.Click
@@ -113,7 +113,7 @@ Public Class frmRecibosVencimento
                 Dim cmdTotal As New SqlCommand(strSQL, cnTotal)
                 cmdTotal.Parameters.AddWithValue("@NumeroFuncionario", CInt(dgvRow.Cells(Me.colNúmeroFuncionário.Index).Value))
                 cmdTotal.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year)
-                cmdTotal.Parameters.AddWithValue("@Mes", Me.funMêsDados())
+                cmdTotal.Parameters.AddWithValue("@Mes", funMêsDados(strMês, Me.calMês.ActiveMonth.Month))
                 cmdTotal.Parameters.AddWithValue("@SujeitoDescontos", Convert.ToSingle(dgvRow.Cells(Me.colSujeitoDescontos.Index).Value))
                 cmdTotal.Parameters.AddWithValue("@TaxaIRS", Convert.ToSingle(dgvRow.Cells(Me.colTaxaIRS.Index).Value))
                 cmdTotal.Parameters.AddWithValue("@DescontoIRS", Convert.ToSingle(dgvRow.Cells(Me.colDescontoIRS.Index).Value))
@@ -268,15 +268,6 @@ Public Class frmRecibosVencimento
         End If
     End Function
 
-    Private Function funMêsDados() As Integer
-        If Me.strMês = "Férias" Then
-            Return 14
-        ElseIf Me.strMês = "Natal" Then
-            Return 13
-        Else
-            Return Me.calMês.ActiveMonth.Month
-        End If
-    End Function
 
     ''' <summary>
     ''' The first ticked row from intInício on, or -1.
@@ -288,14 +279,6 @@ Public Class frmRecibosVencimento
         Return -1
     End Function
 
-    Private Sub subBotões()
-        Me.btnMêsCorrente.Enabled = (strMês = "Férias" OrElse strMês = "Natal")
-        Me.btnMêsCorrente.BackColor = If(Me.btnMêsCorrente.Enabled, Color.WhiteSmoke, Color.Aqua)
-        Me.btnSubsídioFérias.Enabled = (strMês <> "Férias")
-        Me.btnSubsídioFérias.BackColor = If(Me.btnSubsídioFérias.Enabled, Color.WhiteSmoke, Color.Aqua)
-        Me.btnSubsídioNatal.Enabled = (strMês <> "Natal")
-        Me.btnSubsídioNatal.BackColor = If(Me.btnSubsídioNatal.Enabled, Color.WhiteSmoke, Color.Aqua)
-    End Sub
 
     ''' <summary>
     ''' One row per employee with a Mês record for the period, ordered by name and ticked for
@@ -315,7 +298,7 @@ Public Class frmRecibosVencimento
             Dim cnMês As New SqlConnection(Settings.strSQLConnection)
             Dim cmdMês As New SqlCommand(strSQL, cnMês)
             cmdMês.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year)
-            cmdMês.Parameters.AddWithValue("@MesDados", Me.funMêsDados())
+            cmdMês.Parameters.AddWithValue("@MesDados", funMêsDados(strMês, Me.calMês.ActiveMonth.Month))
             cnMês.Open()
             Dim dtrMês As SqlDataReader = cmdMês.ExecuteReader
             While dtrMês.Read
