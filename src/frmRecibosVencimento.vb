@@ -201,7 +201,8 @@ Public Class frmRecibosVencimento
             Call subPrintValor(g, "Horas extras", dgvRow.Cells(Me.colHorasExtras.Index).Value)
             Call subPrintValor(g, "Subsídio de refeição", dgvRow.Cells(Me.colSubRefeição.Index).Value)
             Call subPrintValor(g, "Faltas", -Convert.ToSingle(dgvRow.Cells(Me.colFaltas.Index).Value))
-            g.DrawLine(Pens.Black, Me.sglMargemDireita - 150, Me.y, Me.sglMargemDireita, Me.y)
+            g.DrawLine(Pens.Black, Me.sglMargemDireita - 150, Me.y + 1, Me.sglMargemDireita, Me.y + 1)
+            Me.y += 4
             Call subPrintValor(g, "Total ilíquido", dgvRow.Cells(Me.colTotalIlíquido.Index).Value)
             Me.y += 10
             Call subPrintValor(g, "Sujeito a descontos", dgvRow.Cells(Me.colSujeitoDescontos.Index).Value)
