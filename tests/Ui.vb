@@ -104,12 +104,6 @@ Public NotInheritable Class Ui
         Next
     End Sub
 
-    ''' <summary>Lets the UI thread handle what is queued (the closing of dialogs among it).</summary>
-    Public Shared Sub Esperar(Optional ByVal ms As Integer = 300)
-        Thread.Sleep(ms)
-        Correr(Sub() Application.DoEvents())
-    End Sub
-
 End Class
 
 ''' <summary>Test data written and read straight in the stand-in's database.</summary>
