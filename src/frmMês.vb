@@ -231,13 +231,7 @@ Public Class frmMês
                 Return False
             End If
             For Each txb As TextBox In New TextBox() {Me.txbVencimentoBase, Me.txbSubRefeição, Me.txbTaxaIRS}
-                If Not IsNumeric(txb.Text) Then
-                    MsgBox("O valor (" & txb.Text & ") não é um número!")
-                    Return False
-                ElseIf Convert.ToDecimal(txb.Text) < 0 Then
-                    MsgBox("O valor (" & txb.Text & ") é negativo!")
-                    Return False
-                End If
+                If Not funTestaValorNãoNegativo(txb.Text, "") Then Return False
             Next
             Return True
         Catch ex As Exception

@@ -94,13 +94,7 @@ Public Class frmRendas
                         MsgBox("Designação da renda muito comprida!")
                         Return False
                     End If
-                    If Not IsNumeric(strValor) Then
-                        MsgBox("O valor da renda " & strDesignação & " (" & strValor & ") não é um número!")
-                        Return False
-                    ElseIf Convert.ToDecimal(strValor) < 0 Then
-                        MsgBox("O valor da renda " & strDesignação & " é negativo!")
-                        Return False
-                    End If
+                    If Not funTestaValorNãoNegativo(strValor, "da renda " & strDesignação & " ") Then Return False
                 End If
             Next
             Return True

@@ -149,13 +149,7 @@ Public Class frmSettings
             Next
 
             For Each txbTaxa As TextBox In New TextBox() {Me.txbTaxaSegSocialSócioEmpresa, Me.txbTaxaSegSocialFuncionárioEmpresa, Me.txbTaxaSegSocialSócio, Me.txbTaxaSegSocialFuncionário, Me.txbTaxaIRP}
-                If Not IsNumeric(txbTaxa.Text) Then
-                    MsgBox("O valor da taxa (" & txbTaxa.Text & ") não é um número!")
-                    Return False
-                ElseIf Convert.ToDecimal(txbTaxa.Text) < 0 Then
-                    MsgBox("O valor da taxa (" & txbTaxa.Text & ") é negativo!")
-                    Return False
-                End If
+                If Not funTestaValorNãoNegativo(txbTaxa.Text, "da taxa ") Then Return False
             Next
 
             Return True

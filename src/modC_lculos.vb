@@ -215,4 +215,19 @@ Module modCálculos
 
     End Function
 
+    ''' <summary>
+    ''' True for a number of 0 or more. Otherwise a message names the value, e.g. "O valor da taxa
+    ''' (dez) não é um número!", and the result is False.
+    ''' </summary>
+    Friend Function funTestaValorNãoNegativo(ByVal Valor As String, ByVal Descrição As String) As Boolean
+        If Not IsNumeric(Valor) Then
+            MsgBox("O valor " & Descrição & "(" & Valor & ") não é um número!")
+            Return False
+        ElseIf Convert.ToDecimal(Valor) < 0 Then
+            MsgBox("O valor " & Descrição & "(" & Valor & ") é negativo!")
+            Return False
+        End If
+        Return True
+    End Function
+
 End Module
