@@ -44,6 +44,7 @@ Public Class frmMês
                 Me.subFormataCalendário(Me.calMês.ActiveMonth.Year, Me.calMês.ActiveMonth.Month)
                 Me.subRebuildArvore()
                 Me.subLimpaValores()
+                subBotõesPeríodo(strMês, Me.btnMêsCorrente, Me.btnSubsídioFérias, Me.btnSubsídioNatal)
             End If
         Catch ex As Exception
             modLog.subErro(ex)

@@ -30,19 +30,27 @@ Public Class MêsTests
 
         Ui.Correr(Sub() frm.btnSubsídioNatal.PerformClick())
         Assert.Equal({"30", "0", ""}, Ui.Valor(Function() New String() {frm.txbDiasMês.Text, frm.txbDiasSubRefeição.Text, frm.txbVencimentoBase.Text}))
+        Dim gravaComTaxa As Action(Of String) = Sub(strTaxa)
+                                                    For Each txb As TextBox In New TextBox() {frm.txbDiasBaixa, frm.txbDiasFérias, frm.txbDiasFaltas, frm.txbSubRefeição}
+                                                        txb.Text = "0"
+                                                    Next
+                                                    frm.txbVencimentoBase.Text = "950,5"
+                                                    frm.txbTaxaIRS.Text = strTaxa
+                                                    frm.btnGravar.PerformClick()
+                                                End Sub
         Ui.Correr(Sub()
-                      For Each txb As TextBox In New TextBox() {frm.txbDiasBaixa, frm.txbDiasFérias, frm.txbDiasFaltas, frm.txbSubRefeição}
-                          txb.Text = "0"
-                      Next
-                      frm.txbVencimentoBase.Text = "950,5"
-                      frm.txbTaxaIRS.Text = "10"
-                      frm.btnGravar.PerformClick()
-                      frm.btnMêsCorrente.PerformClick()
+                      gravaComTaxa("10")
+                      frm.calMês.SelectDate(New Date(2021, 5, 1))
+                  End Sub)
+        ' A month change goes back to the month: its buttons and its record.
+        Assert.Equal({False, True, True}, Ui.Valor(Function() New Boolean() {frm.btnMêsCorrente.Enabled, frm.btnSubsídioFérias.Enabled, frm.btnSubsídioNatal.Enabled}))
+        Ui.Correr(Sub()
+                      selecciona()
+                      gravaComTaxa("12")
                   End Sub)
         Dim dt As DataTable = Bd.Linhas("SELECT Mês, TaxaIRS FROM Mês WHERE NúmeroFuncionário=501 AND Ano=2021 ORDER BY Mês")
-        Assert.Equal({4, 13}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Mês"))).ToArray())
-        Assert.Equal(0.115F, dt.Rows(0)("TaxaIRS"))
-        Assert.Equal("11,5", Ui.Valor(Function() frm.txbTaxaIRS.Text))
+        Assert.Equal({4, 5, 13}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Mês"))).ToArray())
+        Assert.Equal({0.115F, 0.12F, 0.1F}, dt.Rows.Cast(Of DataRow).Select(Function(r) CSng(r("TaxaIRS"))).ToArray())
     End Sub
 
     <Fact>
