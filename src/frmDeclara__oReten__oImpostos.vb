@@ -941,11 +941,11 @@ Public Class frmDeclaraçãoRetençãoImpostos
             For Each dgvRow As DataGridViewRow In Me.dgvDadosIRS.Rows
                 ' Skips the new-row placeholder. The social-security total is recomputed from each
                 ' row's amount and the percentages in Settings. A row whose stored rate equals
-                ' Settings.sglTaxaSegSocialFuncionário takes the employee rate, and every other
-                ' row takes the partner rate.
+                ' Settings.sglTaxaSegSocialFuncionárioEmpresa / 100 (as subCarregaValoresIRS stores
+                ' it) takes the employee rate, and every other row takes the partner rate.
                 If dgvRow.IsNewRow = False Then
                     'Somatório da Segurança Social
-                    If Convert.ToDecimal(Me.dgvDadosIRS.Rows(dgvRow.Index).Cells(Me.colDadosIRSTaxaSegSocial.Index).Value) = Settings.sglTaxaSegSocialFuncionário Then
+                    If Convert.ToDecimal(Me.dgvDadosIRS.Rows(dgvRow.Index).Cells(Me.colDadosIRSTaxaSegSocial.Index).Value) = Settings.sglTaxaSegSocialFuncionárioEmpresa / 100 Then
                         ' Each row is rounded to cents before it is added, so the total can differ
                         ' from rounding the sum. For example, 1234.56 × 11 / 100 = 135.8016 adds
                         ' 135.80.

@@ -35,6 +35,8 @@ Public Class DeclaraçãoRetençãoImpostosTests
         Assert.Equal(381.0F, linhas(1).Cells(frm.colDadosIRSDescontoIRS.Index).Value)
         Assert.Equal(0.2F, linhas(1).Cells(frm.colDadosIRSTaxaSegSocial.Index).Value)
         Assert.Equal(482.0F.ToString("#,##0.00 €"), Ui.Valor(Function() frm.txbTotalDescontoIRS.Text))
+        ' Seg. Social: each row at its own rate, 1018 x 11 % + 1907,69 x 20 %.
+        Assert.Equal((111.98F + 381.54F).ToString("#,##0.00 €"), Ui.Valor(Function() frm.txbTotalDescontoSegSocial.Text))
         Assert.Equal(100.0F.ToString("#,##0.00 €"), Ui.Valor(Function() frm.txbTotalDescontoIRP.Text))
         Assert.Single(funLinhas(frm.dgvDadosIRP))
 
