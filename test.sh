@@ -19,10 +19,13 @@ start_sql_server "$ROOT/out/tests.db" "$SALARIOS_SQL_PORT" || exit 1
 trap 'stop_sql_server; [ -n "$XVFB_PID" ] && kill $XVFB_PID' EXIT
 cd out/tests
 RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-mono "$RUNNER" Tests.dll -noshadow -parallel none "$@" | tee ../tests.log
+mono "$RUNNER" Tests.dll -noshadow -appdomains denied -parallel none "$@" | tee ../tests.log
 total=$(grep -oE 'Total: [0-9]+' ../tests.log | tail -1 | grep -oE '[0-9]+')
 failed=$(grep -oE 'Failed: [0-9]+' ../tests.log | tail -1 | grep -oE '[0-9]+')
 skipped=$(grep -oE 'Skipped: [0-9]+' ../tests.log | tail -1 | grep -oE '[0-9]+')
-total=${total:-0}; failed=${failed:-1}; skipped=${skipped:-0}
-echo "$((total - failed - skipped)) passed, $failed failed"
+total=${total:-0}; failed=${failed:-0}; skipped=${skipped:-0}
+passed=$((total - failed - skipped))
+# No total read, or no test run: 0 passed, and the run fails.
+[ "$total" = 0 ] && failed=1
+echo "$passed passed, $failed failed"
 [ "$failed" = 0 ] && [ "$total" -gt 0 ]
