@@ -209,6 +209,32 @@ Public Class ConfiguraçãoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OServidorQueProcurarListaDáOsDadosAosEcrãs()
+        Bd.Funcionário(701, "Xavier Servidor")
+        Dim frm As frmSettings = Ui.Abrir(Function(m) m.btnSettings, Function() Salários.My.MyProject.Forms.frmSettings)
+        Dim strServidorAntes As String = Ui.Valor(Function() frm.cmbServidor.Text)
+        Try
+            Ui.Correr(Sub()
+                          frm.btnProcurar.PerformClick()
+                          frm.cmbServidor.DroppedDown = False
+                          frm.cmbServidor.SelectedIndex = 0
+                          frm.btnGravar.PerformClick()
+                      End Sub)
+            ' This machine's name, as the SQL Server Browser answers.
+            Assert.StartsWith(Net.Dns.GetHostName(), Settings.strDataSouce)
+
+            Ui.Correr(Sub() Salários.My.MyProject.Forms.frmEditarFuncionários.Close())
+            Dim frmFuncionários As frmEditarFuncionários = Ui.Abrir(Function(m) m.btnEditarFuncionários, Function() Salários.My.MyProject.Forms.frmEditarFuncionários)
+            Assert.Contains("Xavier Servidor", Ui.Valor(Function() frmFuncionários.tvwFuncionários.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToList()))
+        Finally
+            Ui.Correr(Sub()
+                          frm.cmbServidor.Text = strServidorAntes
+                          frm.btnGravar.PerformClick()
+                      End Sub)
+        End Try
+    End Sub
+
 End Class
 
 Public Class SobreTests
@@ -231,7 +257,8 @@ Public Class ServidoresSqlTests
         Dim servidores As clsSqlServer.ServerInstance() = clsSqlServer.EnumerateServers("localhost")
         Assert.Single(servidores)
         Assert.Equal(Net.Dns.GetHostName(), servidores(0).Server)
-        Assert.Equal("", servidores(0).Instance)
+        ' The tests' server is not on port 1433: a named instance.
+        Assert.Equal("SALARIOS", servidores(0).Instance)
         Assert.True(servidores(0).IsLocal)
     End Sub
 
