@@ -299,7 +299,7 @@ Public Class frmRecibosVencimento
             Dim cnMês As New SqlConnection(Settings.strSQLConnection)
             Dim cmdMês As New SqlCommand(strSQL, cnMês)
             cmdMês.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year)
-            cmdMês.Parameters.AddWithValue("@MesDados", funMêsDados(strMês, Me.calMês.ActiveMonth.Month))
+            cmdMês.Parameters.AddWithValue("@MesDados", funMêsDados(Mês, Me.calMês.ActiveMonth.Month))
             cnMês.Open()
             Dim dtrMês As SqlDataReader = cmdMês.ExecuteReader
             While dtrMês.Read
