@@ -57,10 +57,17 @@ Module Program
     Private Sub subBrowser(ByVal intPorta As Integer)
         Dim strNomeInstância As String = If(intPorta = 1433, "MSSQLSERVER", "SALARIOS")
         Dim texto As String = "ServerName;" & Dns.GetHostName() & ";InstanceName;" & strNomeInstância & ";IsClustered;No;Version;15.0.2000.5;tcp;" & intPorta & ";;"
+        ' SVR_RESP: 0x05, the text's 16-bit length, then the text.
+        Dim dados As Byte() = Encoding.ASCII.GetBytes(texto)
+        Dim resposta(dados.Length + 2) As Byte
+        resposta(0) = &H5
+        resposta(1) = CByte(dados.Length And &HFF)
+        resposta(2) = CByte(dados.Length >> 8)
+        Array.Copy(dados, 0, resposta, 3, dados.Length)
         For Each endereço As IPAddress In From i In NetworkInformation.NetworkInterface.GetAllNetworkInterfaces() From u In i.GetIPProperties().UnicastAddresses Where u.Address.AddressFamily = AddressFamily.InterNetwork Select u.Address
             Try
                 Dim udp As New UdpClient(New IPEndPoint(endereço, 1434))
-                Dim t As New Thread(Sub() subResponder(udp, texto)) With {.IsBackground = True}
+                Dim t As New Thread(Sub() subResponder(udp, resposta)) With {.IsBackground = True}
                 t.Start()
             Catch ex As SocketException
                 Console.Error.WriteLine("SQL Server Browser not started on " & endereço.ToString() & ": " & ex.Message)
@@ -68,17 +75,11 @@ Module Program
         Next
     End Sub
 
-    Private Sub subResponder(ByVal udp As UdpClient, ByVal texto As String)
+    Private Sub subResponder(ByVal udp As UdpClient, ByVal resposta As Byte())
         Do
             Dim origem As New IPEndPoint(IPAddress.Any, 0)
             Dim pedido As Byte() = udp.Receive(origem)
             If pedido.Length = 0 OrElse pedido(0) < &H1 OrElse pedido(0) > &H4 Then Continue Do
-            Dim dados As Byte() = Encoding.ASCII.GetBytes(texto)
-            Dim resposta(dados.Length + 2) As Byte
-            resposta(0) = &H5
-            resposta(1) = CByte(dados.Length And &HFF)
-            resposta(2) = CByte(dados.Length >> 8)
-            Array.Copy(dados, 0, resposta, 3, dados.Length)
             udp.Send(resposta, resposta.Length, origem)
         Loop
     End Sub
