@@ -157,6 +157,9 @@ Public Class frmDeclaraçãoDescontosIRS
             End With
         Catch ex As Exception
             subErro(ex)
+        Finally
+            frmPrint.Dispose()
+            pdRelatorios.Dispose()
         End Try
     End Sub
 
@@ -203,18 +206,16 @@ Public Class frmDeclaraçãoDescontosIRS
             ' x and y fields make the order of the drawing calls matter.
             y += 50
 
-            ' The monthly rows are looked up by the visible name, not by the hidden employee
-            ' number. Every TotalMês record of that name for the year is loaded into the same
-            ' fourteen rows.
-            subCarregaValoresMês(dgvFuncionários.Rows(intRowActual).Cells(colNomeFuncionário.Index).Value)
+            ' The monthly rows are looked up by the hidden employee number, so two employees
+            ' with the same name each get their own records.
+            subCarregaValoresMês(dgvFuncionários.Rows(intRowActual).Cells(colNúmeroFuncionário.Index).Value)
 
-            ' The name, NIF, social security number and function are read from the row of the
-            ' month shown on the calendar. If the employee has no record for that month, these
-            ' come back empty.
-            Dim strNomeFuncionário As String = dgvDados.Rows(calMês.ActiveMonth.Month - 1).Cells(colDadosNomeFuncionário.Index).Value
-            Dim strNúmeroSegSocial As String = dgvDados.Rows(calMês.ActiveMonth.Month - 1).Cells(colDadosNúmeroSegSocial.Index).Value
-            Dim strFunção As String = dgvDados.Rows(calMês.ActiveMonth.Month - 1).Cells(colDadosFunção.Index).Value
-            Dim strNIF As String = dgvDados.Rows(calMês.ActiveMonth.Month - 1).Cells(colDadosNIF.Index).Value
+            ' The name, NIF, social security number and function are read from row 0, which
+            ' holds them whichever months the employee has records for.
+            Dim strNomeFuncionário As String = dgvDados.Rows(0).Cells(colDadosNomeFuncionário.Index).Value
+            Dim strNúmeroSegSocial As String = dgvDados.Rows(0).Cells(colDadosNúmeroSegSocial.Index).Value
+            Dim strFunção As String = dgvDados.Rows(0).Cells(colDadosFunção.Index).Value
+            Dim strNIF As String = dgvDados.Rows(0).Cells(colDadosNIF.Index).Value
             Dim strAno As String = calMês.ActiveMonth.Year.ToString
 
             ' X and Y are passed by reference, so each call continues where the previous one
@@ -553,7 +554,7 @@ Public Class frmDeclaraçãoDescontosIRS
     ''' Loads one employee's records for the year into dgvDados and accumulates the yearly IRS
     ''' total.
     ''' </summary>
-    Private Sub subCarregaValoresMês(ByVal NomeFuncionário As String)
+    Private Sub subCarregaValoresMês(ByVal NúmeroFuncionário As String)
         sglTotalDescontoIRS = 0
 
         Try
@@ -581,14 +582,14 @@ Public Class frmDeclaraçãoDescontosIRS
 
             strSQL = "SELECT * FROM Funcionários, TotalMês WHERE "
             strSQL &= "Funcionários.NúmeroFuncionário = TotalMês.NúmeroFuncionário AND "
-            strSQL &= "Funcionários.Nome = @Nome AND "
+            strSQL &= "Funcionários.NúmeroFuncionário = @Numero AND "
             strSQL &= "TotalMês.Ano=@Ano "
             strSQL &= "ORDER BY Funcionários.Nome ASC "
 
             dbConnection = New SqlConnection(Settings.strSQLConnection)
             dbComando = New SqlCommand(strSQL, dbConnection)
-            ' A null name is sent as an empty string.
-            dbComando.Parameters.AddWithValue("@Nome", If(NomeFuncionário, String.Empty))
+            ' A null number is sent as an empty string.
+            dbComando.Parameters.AddWithValue("@Numero", If(NúmeroFuncionário, String.Empty))
             dbComando.Parameters.AddWithValue("@Ano", calMês.ActiveMonth.Year.ToString)
             dbConnection.Open()
             dbLeitor = dbComando.ExecuteReader
@@ -610,8 +611,11 @@ Public Class frmDeclaraçãoDescontosIRS
                     ' is reset per employee in subCarregaValoresMês, before the page uses it.
                     sglTotalDescontoIRS += sglDescontoIRS
 
-                    ' Row 0 always receives the name, even when January has no record.
+                    ' Row 0 always receives the name and numbers, even when January has no record.
                     dgvDados.Rows(0).Cells(colDadosNomeFuncionário.Index).Value = strNomeFuncionário
+                    dgvDados.Rows(0).Cells(colDadosFunção.Index).Value = strFunção
+                    dgvDados.Rows(0).Cells(colDadosNúmeroSegSocial.Index).Value = strNúmeroSegSocial
+                    dgvDados.Rows(0).Cells(colDadosNIF.Index).Value = strNIF
 
                     dgvDados.Rows(intMês - 1).Cells(colDadosNúmeroFuncionário.Index).Value = strNúmeroFuncionário
                     dgvDados.Rows(intMês - 1).Cells(colDadosAno.Index).Value = calMês.ActiveMonth.Year

@@ -222,6 +222,9 @@ Public Class frmDeclaraçãoRetençãoImpostos
 
         Catch ex As Exception
             Call modLog.subErro(ex)
+        Finally
+            ppv.Dispose()
+            pd.Dispose()
         End Try
     End Sub
 
@@ -321,7 +324,9 @@ Public Class frmDeclaraçãoRetençãoImpostos
             For Each dgvRow As DataGridViewRow In Me.dgvDadosIRS.Rows
 
                 ' Rows before intRowActual were drawn on an earlier page. The counter already
-                ' points past the last row drawn when the page fills.
+                ' points past the last row drawn when the page fills. Those rows still count in
+                ' the total.
+                If dgvRow.Index < Me.intRowActual Then sglTotalRetençãoIRS += Convert.ToSingle(dgvRow.Cells(Me.colDadosIRSDescontoIRS.Index).Value)
                 If dgvRow.Index >= Me.intRowActual AndAlso dgvRow.IsNewRow = False Then
                     Dim strNome As String = Me.dgvDadosIRS.Rows(dgvRow.Index).Cells(Me.colDadosIRSNomeFuncionário.Index).Value
                     Dim strNIF As String = Me.dgvDadosIRS.Rows(dgvRow.Index).Cells(Me.colDadosIRSNIF.Index).Value
@@ -352,19 +357,21 @@ Public Class frmDeclaraçãoRetençãoImpostos
 
             Dim sglTotalRetençãoIRP As Single = 0
             ' Subsidies have no rents, so their report leaves out the IRP section. Their IRP grid
-            ' is also emptied when they are loaded.
-            If Not (Me.strMês = "Férias" OrElse Me.strMês = "Natal") Then
+            ' is also emptied when they are loaded. A page that the IRS table filled leaves the
+            ' IRP section to a later page.
+            If bolTerminouPágina = False AndAlso Not (Me.strMês = "Férias" OrElse Me.strMês = "Natal") Then
                 'IRP
                 Call subPrintCabeçalhoRelatórioIRP(e.Graphics)
                 Call subPrintCabeçalhoTabelaIRP(e.Graphics)
 
                 y = y + Me.sglEspaçoLinha
-                ' The IRP loop reuses the same row counter, starting it again at the first rent
-                ' row.
-                Me.intRowActual = 0
+                ' The IRP loop goes on with the same row counter: rent row i is printed row
+                ' intLinhasIRS + i, so a page that the rents fill resumes at the next rent.
+                Dim intLinhasIRS As Integer = Me.dgvDadosIRS.Rows.Count - 1
                 For Each dgvRow As DataGridViewRow In Me.dgvDadosIRP.Rows
 
-                    If dgvRow.Index >= Me.intRowActual AndAlso dgvRow.IsNewRow = False Then
+                    If intLinhasIRS + dgvRow.Index < Me.intRowActual Then sglTotalRetençãoIRP += Convert.ToSingle(dgvRow.Cells(Me.colDadosIRPValorIRP.Index).Value)
+                    If intLinhasIRS + dgvRow.Index >= Me.intRowActual AndAlso dgvRow.IsNewRow = False Then
                         Dim strDesignacao As String = Me.dgvDadosIRP.Rows(dgvRow.Index).Cells(Me.colDadosIRPDesignação.Index).Value
                         Dim sglRenda As Single = Convert.ToSingle(Me.dgvDadosIRP.Rows(dgvRow.Index).Cells(Me.colDadosIRPRenda.Index).Value)
                         Dim sglTaxaIRP As Single = Convert.ToSingle(Me.dgvDadosIRP.Rows(dgvRow.Index).Cells(Me.colDadosIRPTaxaIRP.Index).Value)
@@ -811,7 +818,8 @@ Public Class frmDeclaraçãoRetençãoImpostos
                     cmdHorasExtras = New SqlCommand(strSQLH, cnHorasExtras)
                     cmdHorasExtras.Parameters.AddWithValue("@Numero", lngNúmero.ToString)
                     cmdHorasExtras.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year.ToString)
-                    cmdHorasExtras.Parameters.AddWithValue("@Mes", Me.calMês.ActiveMonth.Month.ToString("00"))
+                    ' A subsidy's Mês (13 or 14) has no overtime of its own.
+                    cmdHorasExtras.Parameters.AddWithValue("@Mes", intMêsDados.ToString("00"))
                     cnHorasExtras.Open()
                     dtrHorasExtras = cmdHorasExtras.ExecuteReader
                     If dtrHorasExtras.HasRows Then
@@ -875,6 +883,9 @@ Public Class frmDeclaraçãoRetençãoImpostos
             cmdMês = Nothing
         Catch ex As Exception
             Call modLog.subErro(ex)
+        Finally
+            ' A row that throws skips the Close above. Closing the connection closes its reader.
+            If cnMês IsNot Nothing Then cnMês.Close()
         End Try
     End Sub
 

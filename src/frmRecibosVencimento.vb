@@ -308,13 +308,13 @@ Public Class frmRecibosVencimento
                 Dim sglVencimentoBase As Single = Convert.ToDecimal(dtrMês("VencimentoBase").ToString.Trim)
                 Dim sglTotalSubRefeição As Single = If(bolSubsídio, 0, Int(dtrMês("DiasSubRefeição")) * Convert.ToSingle(dtrMês("SubRefeição")))
 
-                '-----Horas Extras (of the calendar's month, as the declaration takes them)
+                '-----Horas Extras (of the period's Mês, as the declaration takes them: a subsidy has none)
                 Dim sglFinalHorasExtras As Single = 0
                 Dim cnHorasExtras As New SqlConnection(Settings.strSQLConnection)
                 Dim cmdHorasExtras As New SqlCommand("SELECT * FROM HorasExtras WHERE NúmeroFuncionário=@Numero AND Ano=@Ano AND Mês=@Mes", cnHorasExtras)
                 cmdHorasExtras.Parameters.AddWithValue("@Numero", CInt(strNúmero))
                 cmdHorasExtras.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year)
-                cmdHorasExtras.Parameters.AddWithValue("@Mes", Me.calMês.ActiveMonth.Month)
+                cmdHorasExtras.Parameters.AddWithValue("@Mes", funMêsDados(Mês, Me.calMês.ActiveMonth.Month))
                 cnHorasExtras.Open()
                 Dim dtrHorasExtras As SqlDataReader = cmdHorasExtras.ExecuteReader
                 While dtrHorasExtras.Read

@@ -44,6 +44,8 @@ Public Class DeclaraçãoRetençãoImpostosTests
         linhas = funLinhas(frm.dgvDadosIRS)
         Assert.Single(linhas)
         Assert.Equal(13, linhas(0).Cells(frm.colDadosIRSMês.Index).Value)
+        ' The calendar's month overtime is not part of the subsidy.
+        Assert.Equal(1000.0F, linhas(0).Cells(frm.colDadosIRSSujeitoDescontos.Index).Value)
         Assert.Empty(funLinhas(frm.dgvDadosIRP))
         Assert.Equal(0.0F.ToString("#,##0.00 €"), Ui.Valor(Function() frm.txbTotalDescontoIRP.Text))
         Ui.Correr(Sub() frm.btnMêsCorrente.PerformClick())
@@ -54,19 +56,35 @@ Public Class DeclaraçãoRetençãoImpostosTests
         Bd.Funcionário(303, "Fábio Único")
         Bd.Mês(303, 2023, 6, 900, 0, 0, 0, 0.1)
         Dim frm As frmDeclaraçãoRetençãoImpostos = funAbrir()
-        Ui.Correr(Sub() frm.calMês.SelectDate(New Date(2023, 6, 1)))
-        Assert.Single(funLinhas(frm.dgvDadosIRS))
-        Ui.Páginas.Clear()
-
-        Ui.Correr(Sub()
-                      frm.chkContabilidade.Checked = True
-                      frm.chkArquivo.Checked = True
-                      frm.btnImprimir.PerformClick()
-                  End Sub)
 
         ' Contabilidade and Arquivo, one page each.
-        Assert.Equal({2}, Ui.Páginas.ToArray())
+        Assert.Equal({2}, funPáginas(frm, New Date(2023, 6, 1), True))
+        Assert.Single(funLinhas(frm.dgvDadosIRS))
     End Sub
+
+    <Fact>
+    Public Sub UmaTabelaIRSDeMaisDeUmaPáginaTerminaComAsRendas()
+        For intNúmero As Integer = 310 To 349
+            Bd.Funcionário(intNúmero, "Retenção " & intNúmero)
+            Bd.Mês(intNúmero, 2023, 9, 900, 0, 0, 0, 0.1)
+        Next
+        Bd.Executar("INSERT INTO Rendas VALUES (2023, 9, 'Armazém', 500)")
+
+        ' Forty employees fill the first page; the rest, the rents and the totals take the second.
+        Assert.Equal({2}, funPáginas(funAbrir(), New Date(2023, 9, 1), False))
+    End Sub
+
+    ''' <summary>Prints the month of datMês, Contabilidade and maybe Arquivo; the pages of each preview.</summary>
+    Private Shared Function funPáginas(ByVal frm As frmDeclaraçãoRetençãoImpostos, ByVal datMês As Date, ByVal bolArquivo As Boolean) As Integer()
+        Ui.Correr(Sub() frm.calMês.SelectDate(datMês))
+        Ui.Páginas.Clear()
+        Ui.Correr(Sub()
+                      frm.chkContabilidade.Checked = True
+                      frm.chkArquivo.Checked = bolArquivo
+                      frm.btnImprimir.PerformClick()
+                  End Sub)
+        Return Ui.Páginas.ToArray()
+    End Function
 
 End Class
 
@@ -94,6 +112,23 @@ Public Class DeclaraçãoDescontosIRSTests
                   End Sub)
         ' Contabilidade, Funcionário and Arquivo for each ticked employee.
         Assert.Equal({6, 3}, Ui.Páginas.ToArray())
+
+        ' Another employee of the same name, paid in March only, printed from June.
+        Bd.Funcionário(403, "Filipe Anual")
+        Bd.Executar("INSERT INTO TotalMês VALUES (403, 2022, 3, 600, 0.05, 30)")
+        Ui.Mensagens.Clear()
+        Ui.Correr(Sub()
+                      frm.calMês.SelectDate(New Date(2022, 6, 1))
+                      For Each r As DataGridViewRow In frm.dgvFuncionários.Rows
+                          r.Cells(frm.colImprimir.Index).Value = (CStr(r.Cells(frm.colNúmeroFuncionário.Index).Value) = "403")
+                      Next
+                      frm.btnImprimir.PerformClick()
+                  End Sub)
+        Assert.Empty(Ui.Mensagens)
+        ' The page read his own records alone: March, and no January.
+        Assert.Equal("Filipe Anual", Ui.Valor(Function() frm.dgvDados.Rows(0).Cells(frm.colDadosNomeFuncionário.Index).Value))
+        Assert.Null(Ui.Valor(Function() frm.dgvDados.Rows(0).Cells(frm.colDadosDescontoIRS.Index).Value))
+        Assert.Equal(30.0F, Ui.Valor(Function() frm.dgvDados.Rows(2).Cells(frm.colDadosDescontoIRS.Index).Value))
     End Sub
 
 End Class

@@ -154,6 +154,8 @@ Public Class RecibosVencimentoTests
                       frm.btnMêsCorrente.PerformClick()
                   End Sub)
         Assert.Equal({7, 13}, Bd.Linhas("SELECT Mês FROM TotalMês WHERE NúmeroFuncionário=601 AND Ano=2019 ORDER BY Mês").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+        ' July's overtime is not part of the Christmas bonus.
+        Assert.Equal(1040.0F, Bd.Linhas("SELECT SujeitoDescontos FROM TotalMês WHERE NúmeroFuncionário=601 AND Ano=2019 AND Mês=13").Rows(0)(0))
     End Sub
 
     <Fact>
