@@ -93,9 +93,9 @@ Public Class frmEditarFuncionários
                 Dim drFic As SqlDataReader = cmdFic.ExecuteReader()
                 If drFic.HasRows Then
                     Do While drFic.Read()
-                        ' The new number is the row count plus one: with 4 rows in Funcionários
-                        ' the new employee gets 5.
-                        intNúmeroFuncionário = intNúmeroFuncionário + 1
+                        ' The new number is the highest number plus one: with numbers 1, 2 and 4
+                        ' in Funcionários the new employee gets 5.
+                        intNúmeroFuncionário = Math.Max(intNúmeroFuncionário, CInt(drFic("NúmeroFuncionário")))
                     Loop
                 End If
                 intNúmeroFuncionário = intNúmeroFuncionário + 1
@@ -192,8 +192,11 @@ Public Class frmEditarFuncionários
             cmdFic.Parameters.AddWithValue("@NumeroFuncionario", Me.txbNúmeroFuncionário.Text.Trim)
             cmdFic.Parameters.AddWithValue("@NumeroNovo", CStr(intNúmeroFuncionário))
             conFic.Open()
-            intResultado = cmdFic.ExecuteNonQuery()
-            conFic.Close()
+            Try
+                intResultado = cmdFic.ExecuteNonQuery()
+            Finally
+                conFic.Close()
+            End Try
             conFic = Nothing
             cmdFic = Nothing
             strSQL = Nothing
@@ -252,8 +255,8 @@ Public Class frmEditarFuncionários
                 tn = New TreeNode
                 tn.Text = dr("Nome").ToString.Trim
                 tn.Tag = dr("Nome").ToString.Trim
-                ' Rows with an empty termination flag are drawn in grey.
-                If dr("RescindiuAfirmativo").ToString = "" Then
+                ' Rows with a termination flag are drawn in grey.
+                If dr("RescindiuAfirmativo").ToString <> "" Then
                     tn.ForeColor = Color.Gray
                 End If
                 tnNomes.Nodes.Add(tn)

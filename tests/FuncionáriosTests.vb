@@ -6,8 +6,11 @@ Public Class FuncionáriosTests
 
     <Fact>
     Public Sub NovoFuncionárioRecebeONúmeroSeguinteEUmaAlteraçãoActualizaORegisto()
-        Dim frm As frmEditarFuncionários = funAbrir()
+        ' A deleted employee leaves a gap: with Carla in, the row count plus one is her number.
         Dim intAntes As Integer = Bd.Linhas("SELECT NúmeroFuncionário FROM Funcionários").Rows.Count
+        Bd.Funcionário(intAntes + 2, "Carla Antiga")
+        Dim intNovo As Integer = Bd.Linhas("SELECT MAX(NúmeroFuncionário) FROM Funcionários").Rows(0)(0) + 1
+        Dim frm As frmEditarFuncionários = funAbrir()
 
         Ui.Correr(Sub()
                       frm.btnNovo.PerformClick()
@@ -19,7 +22,8 @@ Public Class FuncionáriosTests
                       frm.btnGravar.PerformClick()
                   End Sub)
 
-        Assert.Equal((intAntes + 1).ToString, Ui.Valor(Function() frm.txbNúmeroFuncionário.Text))
+        Assert.Equal(intNovo.ToString, Ui.Valor(Function() frm.txbNúmeroFuncionário.Text))
+        Assert.Equal("Carla Antiga", Bd.Linhas("SELECT Nome FROM Funcionários WHERE NúmeroFuncionário=@p0", intAntes + 2).Rows(0)(0))
         Assert.Contains("Berta Nogueira", Ui.Valor(Function() frm.tvwFuncionários.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToList()))
 
         ' The record shown is saved again with another function: the same row changes.
@@ -31,8 +35,8 @@ Public Class FuncionáriosTests
         Dim dt As DataTable = Bd.Linhas("SELECT * FROM Funcionários WHERE Nome='Berta Nogueira'")
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("Contabilista", dt.Rows(0)("Função"))
-        Assert.Equal(intAntes + 1, dt.Rows(0)("NúmeroFuncionário"))
-        Assert.Equal(intAntes + 1, Bd.Linhas("SELECT NúmeroFuncionário FROM Funcionários").Rows.Count)
+        Assert.Equal(intNovo, dt.Rows(0)("NúmeroFuncionário"))
+        Assert.Equal(intAntes + 2, Bd.Linhas("SELECT NúmeroFuncionário FROM Funcionários").Rows.Count)
     End Sub
 
     <Fact>
