@@ -11,6 +11,11 @@ Public Class frmHorasExtras
     Dim strNúmeroFuncionário As String
     Dim sglValorHoraNormal As Single
     ''' <summary>
+    ''' The grid row that a click or key last put into the inputs, or -1. funValoresEditados writes
+    ''' the edit back to that row.
+    ''' </summary>
+    Dim intLinhaEditada As Integer = -1
+    ''' <summary>
     ''' Stays False until Load finishes, so MonthChanged events raised while Load selects today's
     ''' date do not rebuild the tree and grid. It is set in Finally, so a failed Load still enables
     ''' month changes.
@@ -164,8 +169,11 @@ Public Class frmHorasExtras
             Dim dbDataAdapterTotal As New SqlClient.SqlDataAdapter(myQuery, strSQLConnection)
 
             dbConnTotal.Open()
-            dbDataAdapterTotal.Fill(dataDataSetTotal, "Nome")
-            dbConnTotal.Close()
+            Try
+                dbDataAdapterTotal.Fill(dataDataSetTotal, "Nome")
+            Finally
+                dbConnTotal.Close()
+            End Try
 
             Me.tvwFuncionários.BeginUpdate()
 
@@ -231,7 +239,8 @@ Public Class frmHorasExtras
                     Dim strSql As String
 
                     ' A record is keyed by employee, year, month, day and percentage, so one day
-                    ' can hold several rows with different percentages.
+                    ' can hold several rows with different percentages. A loaded row keeps its
+                    ' stored percentage in Tag, so a changed percentage updates that record.
                     strSql = "IF EXISTS (SELECT * FROM HorasExtras WHERE "
                     strSql += "NúmeroFuncionário=@NumeroFuncionario AND "
                     strSql += "Ano='" & Int(row.Cells(Me.colAno.Index).Value) & "' AND "
@@ -239,17 +248,18 @@ Public Class frmHorasExtras
                     strSql += "Dia='" & Int(row.Cells(Me.colDia.Index).Value) & "' AND "
                     ' Cells hold raw Singles, not formatted text, so ToString gives the culture's
                     ' decimal comma (e.g. "0,5"). Replacing it with a dot gives a SQL literal.
-                    strSql += "Percentagem=Convert(real," & row.Cells(Me.colPercentagem.Index).Value.ToString.Replace(",", ".") & ") "
+                    strSql += "Percentagem=Convert(real," & If(row.Tag, row.Cells(Me.colPercentagem.Index).Value).ToString.Replace(",", ".") & ") "
                     strSql += ") "
                     strSql += "UPDATE HorasExtras SET "
                     strSql += "NúmeroHoras=Convert(real," & row.Cells(Me.colNúmeroHoras.Index).Value.ToString.Replace(",", ".").Replace("€", "").Replace("%", "").Replace(" ", "") & "), "
-                    strSql += "ValorHoraNormal=Convert(real," & row.Cells(Me.colValorHoraNormal.Index).Value.ToString.Replace(",", ".").Replace("€", "").Replace("%", "").Replace(" ", "") & ") "
+                    strSql += "ValorHoraNormal=Convert(real," & row.Cells(Me.colValorHoraNormal.Index).Value.ToString.Replace(",", ".").Replace("€", "").Replace("%", "").Replace(" ", "") & "), "
+                    strSql += "Percentagem=@Percentagem "
                     strSql += "WHERE ("
                     strSql += "NúmeroFuncionário=@NumeroFuncionario AND "
                     strSql += "Ano='" & Int(row.Cells(Me.colAno.Index).Value) & "' AND "
                     strSql += "Mês='" & Int(row.Cells(Me.colMês.Index).Value) & "' AND "
                     strSql += "Dia='" & Int(row.Cells(Me.colDia.Index).Value) & "' AND "
-                    strSql += "Percentagem=Convert(real," & row.Cells(Me.colPercentagem.Index).Value.ToString.Replace(",", ".").Replace("€", "").Replace("%", "").Replace(" ", "") & ") "
+                    strSql += "Percentagem=Convert(real," & If(row.Tag, row.Cells(Me.colPercentagem.Index).Value).ToString.Replace(",", ".").Replace("€", "").Replace("%", "").Replace(" ", "") & ") "
                     strSql += ") "
                     strSql += "ELSE "
                     ' The INSERT has no column list and depends on the table's column order:
@@ -265,13 +275,17 @@ Public Class frmHorasExtras
 
                     Dim dbConn As New SqlClient.SqlConnection(strSQLConnection)
                     Dim dbComm As New SqlClient.SqlCommand(strSql, dbConn)
-                    ' Only the employee number is passed as a parameter. Every other value is
-                    ' spliced into the SQL text.
+                    ' Only the employee number and the new percentage are passed as parameters.
+                    ' Every other value is spliced into the SQL text.
                     dbComm.Parameters.AddWithValue("@NumeroFuncionario", row.Cells(Me.colNúmeroFuncionário.Index).Value.ToString)
+                    dbComm.Parameters.AddWithValue("@Percentagem", row.Cells(Me.colPercentagem.Index).Value)
 
                     dbConn.Open()
-                    i = dbComm.ExecuteNonQuery()
-                    dbConn.Close()
+                    Try
+                        i = dbComm.ExecuteNonQuery()
+                    Finally
+                        dbConn.Close()
+                    End Try
 
                     dbConn = Nothing
                     dbComm = Nothing
@@ -297,18 +311,17 @@ Public Class frmHorasExtras
 
             strSql = "IF EXISTS (SELECT * FROM TotalHorasExtras WHERE "
             strSql += "NúmeroFuncionário=@NumeroFuncionario AND "
-            ' The total's key, including Dia, comes from grid row 0.
+            ' The month has one total, keyed by employee, year and month from grid row 0. Dia
+            ' only records row 0's day when the total is first inserted.
             strSql += "Ano='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colAno.Index).Value) & "' AND "
-            strSql += "Mês='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colMês.Index).Value) & "' AND "
-            strSql += "Dia='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colDia.Index).Value) & "' "
+            strSql += "Mês='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colMês.Index).Value) & "' "
             strSql += ") "
             strSql += "UPDATE TotalHorasExtras SET "
             strSql += "Total=Convert(real," & Me.txbTotal.Text.Replace(",", ".") & ") "
             strSql += "WHERE ("
             strSql += "NúmeroFuncionário=@NumeroFuncionario AND "
             strSql += "Ano='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colAno.Index).Value) & "' AND "
-            strSql += "Mês='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colMês.Index).Value) & "' AND "
-            strSql += "Dia='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colDia.Index).Value) & "' "
+            strSql += "Mês='" & Int(Me.dgvHorasExtras.Rows(0).Cells(Me.colMês.Index).Value) & "' "
             strSql += ") "
             strSql += "ELSE "
             strSql += "INSERT TotalHorasExtras  VALUES ("
@@ -348,6 +361,7 @@ Public Class frmHorasExtras
             Me.txbValorHoraNormal.Text = ""
             Me.btnCorrigir.Visible = False
             Me.btnGravar.Enabled = False
+            Me.intLinhaEditada = -1
 
             ' Inputs were cleared and disabled above, so a click on the new row or a header leaves
             ' them disabled. KeyDown and KeyUp both land here, so arrow keys refill the inputs for
@@ -367,6 +381,8 @@ Public Class frmHorasExtras
 
                 ' Becomes the reference rate that btnCorrigir and funTestaValores compare against.
                 Me.sglValorHoraNormal = System.Convert.ToSingle(Me.txbValorHoraNormal.Text)
+                Me.subComparaValorHoraNormal()
+                Me.intLinhaEditada = Me.dgvHorasExtras.CurrentRow.Index
 
                 Me.txbNúmeroHorasExtras.Enabled = True
                 Me.txbPercentagem.Enabled = True
@@ -418,9 +434,9 @@ Public Class frmHorasExtras
 
                         If Not row.IsNewRow Then
 
-                            ' Matches on the date alone. The first row for that day is
-                            ' overwritten, whatever its percentage.
-                            If Int(Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colAno.Index).Value) = Ano AndAlso Int(Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colMês.Index).Value) = Mês AndAlso Int(Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colDia.Index).Value) = Dia Then
+                            ' Matches the row put into the inputs, or a row of that day with the
+                            ' same percentage. Any other percentage on that day is a new row.
+                            If (row.Index = Me.intLinhaEditada OrElse Convert.ToSingle(row.Cells(Me.colPercentagem.Index).Value) = sglPercentagem) AndAlso Int(Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colAno.Index).Value) = Ano AndAlso Int(Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colMês.Index).Value) = Mês AndAlso Int(Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colDia.Index).Value) = Dia Then
 
                                 Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colNúmeroHoras.Index).Value = sglNúmeroHoras
                                 Me.dgvHorasExtras.Rows(row.Index).Cells(Me.colValorHoraNormal.Index).Value = sglValorHoraNormal
@@ -474,6 +490,7 @@ Public Class frmHorasExtras
         Try
 
             Me.dgvHorasExtras.Rows.Clear()
+            Me.intLinhaEditada = -1
 
             Me.txbNúmeroHorasExtras.Enabled = False
             Me.txbPercentagem.Enabled = False
@@ -536,7 +553,8 @@ Public Class frmHorasExtras
                         ' Same formula as funValoresEditados, with the stored fraction.
                         SubTotal = NúmeroHoras * Me.sglValorHoraNormal * (Percentagem + 1.0)
 
-                        Me.dgvHorasExtras.Rows.Add(dbRead.Item("NúmeroFuncionário").ToString.Trim, Ano, Mês, Dia, NúmeroHoras, Me.sglValorHoraNormal, Percentagem, SubTotal)
+                        ' Tag keeps the stored percentage, the record's key in subGravarDados.
+                        Me.dgvHorasExtras.Rows(Me.dgvHorasExtras.Rows.Add(dbRead.Item("NúmeroFuncionário").ToString.Trim, Ano, Mês, Dia, NúmeroHoras, Me.sglValorHoraNormal, Percentagem, SubTotal)).Tag = Percentagem
 
                         Me.txbValorHoraNormal.Text = Me.sglValorHoraNormal
 
