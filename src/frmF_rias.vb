@@ -98,9 +98,11 @@ Public Class frmFérias
 
             sqlConn.Open()
 
-            sqlDataAdapter.Fill(sqlDataSet, "Nome")
-
-            sqlConn.Close()
+            Try
+                sqlDataAdapter.Fill(sqlDataSet, "Nome")
+            Finally
+                sqlConn.Close()
+            End Try
 
             Me.tvwFuncionários.BeginUpdate()
 

@@ -60,7 +60,7 @@ Module modFeriados
         If (Dia = 1) And (Mês = 11) Then Return FeriadoNmO 'Todos os Santos 
         If (Dia = 1) And (Mês = 12) Then Return FeriadoFac 'Restauração da Independência
         If (Dia = 8) And (Mês = 12) Then Return FeriadoNmO 'Imaculada Connceição
-        If (Dia = 25) And (Mês = 12) Then Return FeriadoNÇO 'Natal
+        If (Dia = 25) And (Mês = 12) Then Return FeriadoNmO 'Natal
 
         ' When Easter is 25 April, Corpo de Deus falls on 24 June and returns "S" before this line
         ' is reached.

@@ -49,7 +49,7 @@ Public Class RegrasTests
             {New Date(2024, 1, 1), "S"}, {New Date(2024, 4, 25), "F"}, {New Date(2024, 5, 1), "F"},
             {New Date(2024, 6, 10), "F"}, {New Date(2024, 8, 15), "S"}, {New Date(2024, 10, 5), "F"},
             {New Date(2024, 11, 1), "S"}, {New Date(2024, 12, 1), "F"}, {New Date(2024, 12, 8), "S"},
-            {New Date(2024, 12, 25), "N"}, {New Date(2024, 6, 24), "R"}, {New Date(2024, 1, 2), ""}}
+            {New Date(2024, 12, 25), "S"}, {New Date(2024, 6, 24), "R"}, {New Date(2024, 1, 2), ""}}
         For Each kv As KeyValuePair(Of Date, String) In esperados
             Assert.Equal(kv.Value, modFeriados.funDiaFeriado(kv.Key))
         Next
