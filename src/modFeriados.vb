@@ -26,7 +26,6 @@ Module modFeriados
         Dim Pascoa As Date
 
         Dim FeriadoNmO As String = "S"
-        Dim FeriadoNÇO As String = "N"
         Dim FeriadoFac As String = "F"
         Dim FeriadoPas As String = "P"
         Dim FeriadoEsp As String = "E"
