@@ -16,7 +16,7 @@ install_missing() {
 }
 
 build_all() {
-    dotnet build "$ROOT/src/Salrios.vbproj" -c Release -o "$ROOT/out/app" -nologo -v q || return 1
+    dotnet build "$ROOT/src/Salários.vbproj" -c Release -o "$ROOT/out/app" -nologo -v q || return 1
     dotnet build "$ROOT/stubs/SqlServer/SqlServer.vbproj" -c Release -o "$ROOT/out/sqlserver" -nologo -v q || return 1
 }
 
