@@ -373,7 +373,7 @@ Public Class frmDeclaraçãoDescontosIRS
     ''' first copy type and the first ticked employee so that the second run starts from the
     ''' beginning. intRowActual changes only if some row is ticked.
     ''' </summary>
-    Private Sub End_Print(ByVal sender As Object, ByVal byvale As System.Drawing.Printing.PrintEventArgs)
+    Private Sub End_Print(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
         If chkContabilidade.Checked Then
             strTipoImpressão = "Contabilidade"
         ElseIf chkFuncionário.Checked Then

@@ -433,7 +433,7 @@ Public Class frmDeclaraçãoRetençãoImpostos
     ''' Printing from the preview window runs the document again, so the copy type and row position
     ''' go back to their starting values here for the next run.
     ''' </summary>
-    Private Sub End_Print(ByVal sender As Object, ByVal byvale As System.Drawing.Printing.PrintEventArgs)
+    Private Sub End_Print(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
         Me.intRowActual = 0
         If Me.chkContabilidade.Checked = True Then
             Me.strTipoImpressão = "Contabilidade"
