@@ -46,7 +46,7 @@ Public Class frmDeclaraçãoDescontosIRS
     Dim sglEspaçoLinha As Single
 
 #Region " Form Load "
-    Private Sub frmRetençãoImpostos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDeclaraçãoDescontosIRS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             strMês = Today.Month.ToString
 

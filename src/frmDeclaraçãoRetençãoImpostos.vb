@@ -482,20 +482,20 @@ Public Class frmDeclaraçãoRetençãoImpostos
 
     '-----Identificação do relatório
     Private Sub subPrintCabeçalhoRelatório(ByVal g As System.Drawing.Graphics)
-        Dim strMês1, strAno, strMês2 As String
+        Dim strNúmeroMês, strSeparador, strPeríodo As String
 
         '-----Identificação do relatório
         If Me.strMês = "Férias" Then
-            strMês2 = "Subsídio de Férias"
+            strPeríodo = "Subsídio de Férias"
         ElseIf Me.strMês = "Natal" Then
-            strMês2 = "Subsídio de Natal"
+            strPeríodo = "Subsídio de Natal"
         Else
-            strMês1 = String.Format("{0:00}", Int(Me.calMês.ActiveMonth.Month))
-            strAno = "-"
-            strMês2 = strMês1 & strAno & Me.calMês.ActiveMonth.Year.ToString
+            strNúmeroMês = String.Format("{0:00}", Int(Me.calMês.ActiveMonth.Month))
+            strSeparador = "-"
+            strPeríodo = strNúmeroMês & strSeparador & Me.calMês.ActiveMonth.Year.ToString
         End If
 
-        Dim strTítulo As String = "Retenção de Impostos: " & strMês2
+        Dim strTítulo As String = "Retenção de Impostos: " & strPeríodo
 
         '-----Título
         Me.x = Me.sglMargemEsquerda + (Me.sglMargemDireita - Me.sglMargemEsquerda) / 2
@@ -743,7 +743,7 @@ Public Class frmDeclaraçãoRetençãoImpostos
 
                     'Obter dados
                     '-----Identificação
-                    Dim lngNúmero As String = dtrMês("NúmeroFuncionário").ToString.Trim
+                    Dim strNúmero As String = dtrMês("NúmeroFuncionário").ToString.Trim
                     Dim intAno As Integer = Int(dtrMês("Ano"))
                     Dim intMêsDados As Integer
 
@@ -816,7 +816,7 @@ Public Class frmDeclaraçãoRetençãoImpostos
 
                     cnHorasExtras = New SqlConnection(Settings.strSQLConnection)
                     cmdHorasExtras = New SqlCommand(strSQLH, cnHorasExtras)
-                    cmdHorasExtras.Parameters.AddWithValue("@Numero", lngNúmero.ToString)
+                    cmdHorasExtras.Parameters.AddWithValue("@Numero", strNúmero)
                     cmdHorasExtras.Parameters.AddWithValue("@Ano", Me.calMês.ActiveMonth.Year.ToString)
                     ' A subsidy's Mês (13 or 14) has no overtime of its own.
                     cmdHorasExtras.Parameters.AddWithValue("@Mes", intMêsDados.ToString("00"))
@@ -874,7 +874,7 @@ Public Class frmDeclaraçãoRetençãoImpostos
                     ' social-security number, NIF, amount subject, social-security rate, IRS rate,
                     ' IRS discount), because printing and totals read cells by those column
                     ' indexes.
-                    Me.dgvDadosIRS.Rows.Add(lngNúmero, intAno, intMêsDados, strNome, strNúmeroSegSocial, strNIF, sglSujeitoDescontos, sglTaxaSegSocial, sglTaxaIRS, sglDescontoIRS)
+                    Me.dgvDadosIRS.Rows.Add(strNúmero, intAno, intMêsDados, strNome, strNúmeroSegSocial, strNIF, sglSujeitoDescontos, sglTaxaSegSocial, sglTaxaIRS, sglDescontoIRS)
 
                 End While
             End If

@@ -164,34 +164,34 @@ Public Class frmHorasExtras
             myQuery += "RescindiuEm>='" & Me.calMês.ActiveMonth.Year.ToString & Me.calMês.ActiveMonth.Month.ToString("00") & "01')) "
             myQuery += "ORDER BY Nome ASC"
 
-            Dim dataDataSetTotal As New DataSet
-            Dim dbConnTotal As New SqlClient.SqlConnection(strSQLConnection)
-            Dim dbDataAdapterTotal As New SqlClient.SqlDataAdapter(myQuery, strSQLConnection)
+            Dim dsFuncionários As New DataSet
+            Dim dbConn As New SqlClient.SqlConnection(strSQLConnection)
+            Dim daFuncionários As New SqlClient.SqlDataAdapter(myQuery, strSQLConnection)
 
-            dbConnTotal.Open()
+            dbConn.Open()
             Try
-                dbDataAdapterTotal.Fill(dataDataSetTotal, "Nome")
+                daFuncionários.Fill(dsFuncionários, "Nome")
             Finally
-                dbConnTotal.Close()
+                dbConn.Close()
             End Try
 
             Me.tvwFuncionários.BeginUpdate()
 
-            Dim mainNodeTotal As New TreeNode
-            mainNodeTotal.Text = "Funcionários"
+            Dim nodFuncionários As New TreeNode
+            nodFuncionários.Text = "Funcionários"
             ' The root's Tag "Funcionários" is what subCarregaValores tests to tell the root from
             ' an employee.
-            mainNodeTotal.Tag = "Funcionários"
-            Me.tvwFuncionários.Nodes.Add(mainNodeTotal)
+            nodFuncionários.Tag = "Funcionários"
+            Me.tvwFuncionários.Nodes.Add(nodFuncionários)
 
-            For Each datRowTotal As DataRow In dataDataSetTotal.Tables("Nome").Rows
+            For Each drFuncionário As DataRow In dsFuncionários.Tables("Nome").Rows
 
-                Dim node1_1 As New TreeNode
-                node1_1.Text = datRowTotal("Nome").ToString.Trim
+                Dim nodFuncionário As New TreeNode
+                nodFuncionário.Text = drFuncionário("Nome").ToString.Trim
                 ' The Tag holds the name, which subCarregaValores uses as @Nome to find the
                 ' employee.
-                node1_1.Tag = datRowTotal("Nome").ToString.Trim
-                mainNodeTotal.Nodes.Add(node1_1)
+                nodFuncionário.Tag = drFuncionário("Nome").ToString.Trim
+                nodFuncionários.Nodes.Add(nodFuncionário)
 
             Next
             Me.tvwFuncionários.EndUpdate()
@@ -501,9 +501,9 @@ Public Class frmHorasExtras
             Me.btnCorrigir.Visible = False
             Me.btnGravar.Enabled = False
 
-            For Each node1_1 As TreeNode In Me.tvwFuncionários.Nodes(0).Nodes
+            For Each nodFuncionário As TreeNode In Me.tvwFuncionários.Nodes(0).Nodes
 
-                node1_1.BackColor = Color.White
+                nodFuncionário.BackColor = Color.White
 
             Next
 

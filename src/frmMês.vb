@@ -138,20 +138,20 @@ Public Class frmMês
             myQuery += "RescindiuEm>='" & Me.calMês.ActiveMonth.Year.ToString & Me.calMês.ActiveMonth.Month.ToString("00") & "01')) "
             myQuery += "ORDER BY Nome ASC"
 
-            Dim dataDataSetTotal As New DataSet
-            Dim dbDataAdapterTotal As New SqlDataAdapter(myQuery, Settings.strSQLConnection)
-            dbDataAdapterTotal.Fill(dataDataSetTotal, "Nome")
+            Dim dsFuncionários As New DataSet
+            Dim daFuncionários As New SqlDataAdapter(myQuery, Settings.strSQLConnection)
+            daFuncionários.Fill(dsFuncionários, "Nome")
 
             Me.tvwFuncionários.BeginUpdate()
-            Dim mainNodeTotal As New TreeNode
-            mainNodeTotal.Text = "Funcionários"
-            mainNodeTotal.Tag = "Funcionários"
-            Me.tvwFuncionários.Nodes.Add(mainNodeTotal)
-            For Each datRowTotal As DataRow In dataDataSetTotal.Tables("Nome").Rows
-                Dim node1_1 As New TreeNode
-                node1_1.Text = datRowTotal("Nome").ToString.Trim
-                node1_1.Tag = datRowTotal("Nome").ToString.Trim
-                mainNodeTotal.Nodes.Add(node1_1)
+            Dim nodFuncionários As New TreeNode
+            nodFuncionários.Text = "Funcionários"
+            nodFuncionários.Tag = "Funcionários"
+            Me.tvwFuncionários.Nodes.Add(nodFuncionários)
+            For Each drFuncionário As DataRow In dsFuncionários.Tables("Nome").Rows
+                Dim nodFuncionário As New TreeNode
+                nodFuncionário.Text = drFuncionário("Nome").ToString.Trim
+                nodFuncionário.Tag = drFuncionário("Nome").ToString.Trim
+                nodFuncionários.Nodes.Add(nodFuncionário)
             Next
             Me.tvwFuncionários.EndUpdate()
         Catch ex As Exception
@@ -170,8 +170,8 @@ Public Class frmMês
             Me.subLimpaValores()
             If Me.tvwFuncionários.SelectedNode Is Nothing OrElse Me.tvwFuncionários.SelectedNode.Tag = "Funcionários" Then Exit Sub
 
-            For Each node1_1 As TreeNode In Me.tvwFuncionários.Nodes(0).Nodes
-                node1_1.BackColor = Color.White
+            For Each nodFuncionário As TreeNode In Me.tvwFuncionários.Nodes(0).Nodes
+                nodFuncionário.BackColor = Color.White
             Next
             Me.tvwFuncionários.SelectedNode.BackColor = Color.Aqua
 
