@@ -215,7 +215,7 @@ Public Class frmDeclaraçãoRetençãoImpostos
                     .Text = "Subsídio de Natal - " & Me.calMês.ActiveMonth.Year.ToString
                 Else
                     ' The month is padded to two digits, for example 3 as "03".
-                    .Text = "Retenção de Impostos: " & Me.calMês.ActiveMonth.Year.ToString & " - " & String.Format("{0:00}", Int(Me.calMês.ActiveMonth.Month))
+                    .Text = "Retenção de Impostos: " & Me.calMês.ActiveMonth.Year.ToString & " - " & String.Format("{0:00}", Me.calMês.ActiveMonth.Month)
                 End If
                 .ShowDialog()
             End With
@@ -490,7 +490,7 @@ Public Class frmDeclaraçãoRetençãoImpostos
         ElseIf Me.strMês = "Natal" Then
             strPeríodo = "Subsídio de Natal"
         Else
-            strNúmeroMês = String.Format("{0:00}", Int(Me.calMês.ActiveMonth.Month))
+            strNúmeroMês = String.Format("{0:00}", Me.calMês.ActiveMonth.Month)
             strSeparador = "-"
             strPeríodo = strNúmeroMês & strSeparador & Me.calMês.ActiveMonth.Year.ToString
         End If

@@ -515,8 +515,8 @@ Public Class frmHorasExtras
 
                 Dim myQuery As String = "SELECT * FROM Funcionários, HorasExtras WHERE "
                 myQuery += "Funcionários.NúmeroFuncionário = HorasExtras.NúmeroFuncionário AND "
-                myQuery += "HorasExtras.Ano = '" & Int(Me.calMês.ActiveMonth.Year) & " 'AND "
-                myQuery += "HorasExtras.Mês = '" & Int(Me.calMês.ActiveMonth.Month) & " 'AND "
+                myQuery += "HorasExtras.Ano = '" & Me.calMês.ActiveMonth.Year & " 'AND "
+                myQuery += "HorasExtras.Mês = '" & Me.calMês.ActiveMonth.Month & " 'AND "
                 myQuery += "Funcionários.Nome=@Nome "
                 myQuery += "ORDER BY HorasExtras.Dia ASC, HorasExtras.Percentagem ASC"
 
@@ -568,8 +568,8 @@ Public Class frmHorasExtras
                     Dim myQueryMês As String = "SELECT * FROM Funcionários, Mês WHERE "
                     myQueryMês += "Funcionários.NúmeroFuncionário = Mês.NúmeroFuncionário AND "
                     myQueryMês += "Funcionários.Nome=@Nome AND "
-                    myQueryMês += "Mês.Ano='" & Int(Me.calMês.ActiveMonth.Year) & "' AND "
-                    myQueryMês += "Mês.Mês='" & Int(Me.calMês.ActiveMonth.Month) & "'"
+                    myQueryMês += "Mês.Ano='" & Me.calMês.ActiveMonth.Year & "' AND "
+                    myQueryMês += "Mês.Mês='" & Me.calMês.ActiveMonth.Month & "'"
 
                     ' A separate connection is used because the first one still has an open data
                     ' reader, and a connection cannot run a second command while its reader is

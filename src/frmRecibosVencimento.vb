@@ -265,7 +265,7 @@ Public Class frmRecibosVencimento
         ElseIf Me.strMês = "Natal" Then
             Return "Subsídio de Natal " & Me.calMês.ActiveMonth.Year.ToString
         Else
-            Return String.Format("{0:00}", Int(Me.calMês.ActiveMonth.Month)) & "-" & Me.calMês.ActiveMonth.Year.ToString
+            Return String.Format("{0:00}", Me.calMês.ActiveMonth.Month) & "-" & Me.calMês.ActiveMonth.Year.ToString
         End If
     End Function
 
