@@ -76,7 +76,6 @@ Public Class frmEditarFuncionários
             Dim strSQL As String
             Dim cmdFic As SqlCommand
             Dim conFic As SqlConnection
-            Dim intResultado As Integer
 
             If Not funTestaValores() Then Exit Sub
 
@@ -193,7 +192,7 @@ Public Class frmEditarFuncionários
             cmdFic.Parameters.AddWithValue("@NumeroNovo", CStr(intNúmeroFuncionário))
             conFic.Open()
             Try
-                intResultado = cmdFic.ExecuteNonQuery()
+                cmdFic.ExecuteNonQuery()
             Finally
                 conFic.Close()
             End Try

@@ -227,8 +227,6 @@ Public Class frmHorasExtras
 
     Private Sub subGravarDados()
 
-        Dim i As Integer
-
         Try
 
             For Each row As DataGridViewRow In Me.dgvHorasExtras.Rows
@@ -282,7 +280,7 @@ Public Class frmHorasExtras
 
                     dbConn.Open()
                     Try
-                        i = dbComm.ExecuteNonQuery()
+                        dbComm.ExecuteNonQuery()
                     Finally
                         dbConn.Close()
                     End Try
@@ -302,8 +300,6 @@ Public Class frmHorasExtras
     End Sub
 
     Private Sub subGravarTotais()
-
-        Dim i As Integer
 
         Try
 
@@ -336,7 +332,7 @@ Public Class frmHorasExtras
             dbCommTotal.Parameters.AddWithValue("@NumeroFuncionario", Me.dgvHorasExtras.Rows(0).Cells(Me.colNúmeroFuncionário.Index).Value.ToString)
 
             dbConnTotal.Open()
-            i = dbCommTotal.ExecuteNonQuery()
+            dbCommTotal.ExecuteNonQuery()
             dbConnTotal.Close()
 
             dbConnTotal = Nothing
