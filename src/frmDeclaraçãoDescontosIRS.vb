@@ -424,12 +424,12 @@ Public Class frmDeclaraçãoDescontosIRS
     End Sub
 
     Private Sub subPrintCabeçalhoRelatório(ByVal g As Graphics)
-        Dim s As String = "Declaração de Descontos IRS: " & calMês.ActiveMonth.Year.ToString
+        Dim strTítulo As String = "Declaração de Descontos IRS: " & calMês.ActiveMonth.Year.ToString
 
         x = sglMargemEsquerda + (sglMargemDireita - sglMargemEsquerda) / 2
         y = 200
 
-        g.DrawString(s, fntTítulo, Brushes.Black, x, y, sfCentro)
+        g.DrawString(strTítulo, fntTítulo, Brushes.Black, x, y, sfCentro)
     End Sub
 
     ''' <summary>
@@ -439,17 +439,17 @@ Public Class frmDeclaraçãoDescontosIRS
     Private Sub subDesenhaString(ByVal g As Graphics, ByRef X As Single, ByRef Y As Single, ByVal Texto As String, ByVal Fonte As Font, _
                                  ByVal MargemEsquerda As Single, ByVal MargemDireita As Single)
         Try
-            Dim s() As String = Texto.Split(" "c)
-            Dim ss As String
+            Dim strPalavras() As String = Texto.Split(" "c)
+            Dim strPalavra As String
             Dim sizeSeguinte As SizeF
 
-            For Each ss In s
-                sizeSeguinte = g.MeasureString(ss, Fonte)
+            For Each strPalavra In strPalavras
+                sizeSeguinte = g.MeasureString(strPalavra, Fonte)
                 If (X + sizeSeguinte.Width > MargemDireita) Then
                     X = MargemEsquerda
                     Y += sizeSeguinte.Height
                 End If
-                g.DrawString(ss, Fonte, Brushes.Black, X, Y, New StringFormat)
+                g.DrawString(strPalavra, Fonte, Brushes.Black, X, Y, New StringFormat)
                 X += sizeSeguinte.Width
             Next
 

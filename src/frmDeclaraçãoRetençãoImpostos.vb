@@ -448,7 +448,7 @@ Public Class frmDeclaraçãoRetençãoImpostos
     '-----Page Header
     Private Sub subPrintCabeçalhoFolha(ByVal g As System.Drawing.Graphics)
         Dim szEmpresa, szMorada, szCódigoPostal, szLocalidade As String
-        Dim szTamanho1, szTamanho2, szTamanho3, szTamanho4 As SizeF
+        Dim szTamanhoEmpresa, szTamanhoMorada, szTamanhoCódigoPostal, szTamanhoLocalidade As SizeF
 
         '-----Linha superior
         g.DrawLine(Me.penCinza3, Me.sglColunaNome, 60, Me.sglColunaValorRetenção, 60)
@@ -462,17 +462,17 @@ Public Class frmDeclaraçãoRetençãoImpostos
         szCódigoPostal = Settings.strCódigoPostalEmpresa
         szLocalidade = Settings.strLocalidadeEmpresa
 
-        szTamanho1 = g.MeasureString(szEmpresa, Me.fntNomeEmpresa)
-        szTamanho2 = g.MeasureString(szMorada, Me.fntMoradaEmpresa)
-        szTamanho3 = g.MeasureString(szCódigoPostal, Me.fntMoradaEmpresa)
-        szTamanho4 = g.MeasureString(szLocalidade, Me.fntMoradaEmpresa)
+        szTamanhoEmpresa = g.MeasureString(szEmpresa, Me.fntNomeEmpresa)
+        szTamanhoMorada = g.MeasureString(szMorada, Me.fntMoradaEmpresa)
+        szTamanhoCódigoPostal = g.MeasureString(szCódigoPostal, Me.fntMoradaEmpresa)
+        szTamanhoLocalidade = g.MeasureString(szLocalidade, Me.fntMoradaEmpresa)
 
         g.DrawString(szEmpresa, Me.fntNomeEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75, New StringFormat())
-        g.DrawString(szMorada, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanho1.Height, New StringFormat())
-        g.DrawString(szCódigoPostal, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanho1.Height + szTamanho2.Height, New StringFormat())
+        g.DrawString(szMorada, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanhoEmpresa.Height, New StringFormat())
+        g.DrawString(szCódigoPostal, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanhoEmpresa.Height + szTamanhoMorada.Height, New StringFormat())
         ' The locality goes on the postcode line, shifted right by the measured width of the
         ' postcode.
-        g.DrawString(szLocalidade, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda + szTamanho3.Width, 75 + szTamanho1.Height + szTamanho2.Height, New StringFormat())
+        g.DrawString(szLocalidade, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda + szTamanhoCódigoPostal.Width, 75 + szTamanhoEmpresa.Height + szTamanhoMorada.Height, New StringFormat())
 
         '-----Tipo de cópia
         Me.y = 150

@@ -230,14 +230,14 @@ Public Class frmRecibosVencimento
         g.DrawLine(Me.penCinza3, Me.sglMargemEsquerda, 60, Me.sglMargemDireita, 60)
         g.DrawLine(Me.penCinza3, Me.sglMargemEsquerda, 170, Me.sglMargemDireita, 170)
 
-        Dim szTamanho1 As SizeF = g.MeasureString(Settings.strNomeEmpresa, Me.fntNomeEmpresa)
-        Dim szTamanho2 As SizeF = g.MeasureString(Settings.strMoradaEmpresa, Me.fntMoradaEmpresa)
-        Dim szTamanho3 As SizeF = g.MeasureString(Settings.strCódigoPostalEmpresa, Me.fntMoradaEmpresa)
+        Dim szTamanhoEmpresa As SizeF = g.MeasureString(Settings.strNomeEmpresa, Me.fntNomeEmpresa)
+        Dim szTamanhoMorada As SizeF = g.MeasureString(Settings.strMoradaEmpresa, Me.fntMoradaEmpresa)
+        Dim szTamanhoCódigoPostal As SizeF = g.MeasureString(Settings.strCódigoPostalEmpresa, Me.fntMoradaEmpresa)
 
         g.DrawString(Settings.strNomeEmpresa, Me.fntNomeEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75, New StringFormat())
-        g.DrawString(Settings.strMoradaEmpresa, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanho1.Height, New StringFormat())
-        g.DrawString(Settings.strCódigoPostalEmpresa, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanho1.Height + szTamanho2.Height, New StringFormat())
-        g.DrawString(Settings.strLocalidadeEmpresa, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda + szTamanho3.Width, 75 + szTamanho1.Height + szTamanho2.Height, New StringFormat())
+        g.DrawString(Settings.strMoradaEmpresa, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanhoEmpresa.Height, New StringFormat())
+        g.DrawString(Settings.strCódigoPostalEmpresa, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda, 75 + szTamanhoEmpresa.Height + szTamanhoMorada.Height, New StringFormat())
+        g.DrawString(Settings.strLocalidadeEmpresa, Me.fntMoradaEmpresa, Brushes.Black, Me.sglMargemEsquerda + szTamanhoCódigoPostal.Width, 75 + szTamanhoEmpresa.Height + szTamanhoMorada.Height, New StringFormat())
     End Sub
 
     Private Sub subPrintLinha(ByVal g As Graphics, ByVal Legenda As String, ByVal Valor As Object, ByVal Fonte As Font)
